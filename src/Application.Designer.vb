@@ -1,0 +1,13 @@
+Namespace My
+
+    Partial Friend Class MyApplication
+
+        Public Sub New()
+            Me.SaveMySettingsOnExit = True
+        End Sub
+
+        Protected Overrides Sub OnCreateMainForm()
+            Me.MainForm = New Global.System.Windows.Forms.Form
+        End Sub
+    End Class
+End Namespace
